@@ -4,7 +4,7 @@ Public Class Form1
     Dim sesion As Boolean = False 'abrir sesion de chat'
     Dim leer As New System.Threading.Thread(AddressOf leert) 'crear un hilo para leer el chat dropbox'
     Dim archivo As String = "" 'fichero de chat'
-    Dim directorio As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Elvetia Software\Chat Dropbox"
+    Friend directorio As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Elvetia Software\Chat Dropbox"
     Dim usuario As String = Environment.UserName 'usuario windows para enviar al chat'
     Dim mensajesenviados As Integer = 0
     Dim entrada As Boolean = True
@@ -26,31 +26,31 @@ Public Class Form1
         End If
 
         If IO.File.Exists(directorio & "\entrada.boolean") Then
-            entrada = New IO.StreamReader(directorio & "\entrada.boolean").ReadToEnd
+            entrada = IO.File.ReadAllText(directorio & "\entrada.boolean")
         Else
             IO.File.AppendAllText(directorio & "\entrada.boolean", True)
         End If
 
         If IO.File.Exists(directorio & "\permanencia.boolean") Then
-            permanencia = New IO.StreamReader(directorio & "\permanencia.boolean").ReadToEnd
+            permanencia = IO.File.ReadAllText(directorio & "\permanencia.boolean")
         Else
             IO.File.AppendAllText(directorio & "\permanencia.boolean", True)
         End If
 
         If IO.File.Exists(directorio & "\salida.boolean") Then
-            salida = New IO.StreamReader(directorio & "\salida.boolean").ReadToEnd
+            salida = IO.File.ReadAllText(directorio & "\salida.boolean")
         Else
             IO.File.AppendAllText(directorio & "\salida.boolean", True)
         End If
 
         If IO.File.Exists(directorio & "\minimizaran.boolean") Then
-            minimizaran = New IO.StreamReader(directorio & "\minimizaran.boolean").ReadToEnd
+            minimizaran = IO.File.ReadAllText(directorio & "\minimizaran.boolean")
         Else
             IO.File.AppendAllText(directorio & "\minimizaran.boolean", True)
         End If
 
         If IO.File.Exists(directorio & "\notificaciones.boolean") Then
-            notificaciones = New IO.StreamReader(directorio & "\notificaciones.boolean").ReadToEnd
+            notificaciones = IO.File.ReadAllText(directorio & "\notificaciones.boolean")
         Else
             IO.File.AppendAllText(directorio & "\notificaciones.boolean", True)
         End If
@@ -65,12 +65,12 @@ Public Class Form1
 
         If IO.File.Exists(directorio & "\idioma.texto") Then
             'existe el fichero idioma.texto'
-            If New IO.StreamReader(directorio & "\idioma.texto").ReadToEnd = "Español" Then
+            If IO.File.ReadAllText(directorio & "\idioma.texto") = "Español" Then
                 'es el Español'
                 IdiomaEspañolToolStripMenuItem.Text = "Idioma: Español"
                 LanguageEnglishToolStripMenuItem.Text = "English"
                 español()
-            ElseIf New IO.StreamReader(directorio & "\idioma.texto").ReadToEnd = "English" Then
+            ElseIf IO.File.ReadAllText(directorio & "\idioma.texto") = "English" Then
                 IdiomaEspañolToolStripMenuItem.Text = "Language: English"
                 LanguageEnglishToolStripMenuItem.Text = "Español"
                 english()
@@ -83,10 +83,10 @@ Public Class Form1
 
         If IO.File.Exists(directorio & "\chat permanente.archivo") Then
             'hay chat permanente'
-            If IO.File.Exists(New IO.StreamReader(directorio & "\chat permanente.archivo").ReadToEnd) Then
-                archivo = New IO.StreamReader(directorio & "\chat permanente.archivo").ReadToEnd
+            If IO.File.Exists(IO.File.ReadAllText(directorio & "\chat permanente.archivo")) Then
+                archivo = IO.File.ReadAllText(directorio & "\chat permanente.archivo")
                 sesion = True
-                TextBox1.Text = destraducir(New IO.StreamReader(archivo).ReadToEnd)
+                TextBox1.Text = destraducir(IO.File.ReadAllText(archivo))
                 Timer4.Start()
                 peso = TextBox1.Text.Length
             Else
@@ -103,10 +103,10 @@ Public Class Form1
             End If
         ElseIf IO.File.Exists(directorio & "\chat predeterminado.archivo") Then
             'no hay chat permanente, pero hay predeterminado'
-            If IO.File.Exists(New IO.StreamReader(directorio & "\chat predeterminado.archivo").ReadToEnd) Then
-                archivo = New IO.StreamReader(directorio & "\chat predeterminado.archivo").ReadToEnd
+            If IO.File.Exists(IO.File.ReadAllText(directorio & "\chat predeterminado.archivo")) Then
+                archivo = IO.File.ReadAllText(directorio & "\chat predeterminado.archivo")
                 sesion = True
-                TextBox1.Text = destraducir(New IO.StreamReader(archivo).ReadToEnd)
+                TextBox1.Text = destraducir(IO.File.ReadAllText(archivo))
                 Timer4.Start()
                 peso = TextBox1.Text.Length
             Else
@@ -137,7 +137,7 @@ Public Class Form1
 
         If IO.File.Exists(directorio & "\usuario.texto") Then
             'leer dato de usuario, archivo usuario.texto'
-            usuario = New IO.StreamReader(directorio & "\usuario.texto").ReadToEnd
+            usuario = IO.File.ReadAllText(directorio & "\usuario.texto")
         Else
             'no existe el archivo dato de usuario, crearlo'
             IO.File.AppendAllText(directorio & "\usuario.texto", usuario)
@@ -278,7 +278,7 @@ Public Class Form1
     Public Sub leert()
         If IO.File.Exists(archivo) Then
             Try
-                TextBox1.Text = destraducir(New IO.StreamReader(archivo).ReadToEnd)
+                TextBox1.Text = destraducir(IO.File.ReadAllText(archivo))
             Catch ex As Exception
             End Try
         End If
@@ -291,7 +291,7 @@ Public Class Form1
                 IO.File.AppendAllText(directorio & "\chat predeterminado.archivo", archivo)
                 sesion = True
                 Try
-                    TextBox1.Text = destraducir(New IO.StreamReader(archivo).ReadToEnd)
+                    TextBox1.Text = destraducir(IO.File.ReadAllText(archivo))
                 Catch ex As Exception
 
                 End Try
@@ -315,7 +315,7 @@ Public Class Form1
 
             sesion = True
             Try
-                TextBox1.Text = destraducir(New IO.StreamReader(archivo).ReadToEnd)
+                TextBox1.Text = destraducir(IO.File.ReadAllText(archivo))
             Catch ex As Exception
 
             End Try
@@ -548,6 +548,8 @@ Public Class Form1
 
                     End Try
                 Loop
+            Else
+                Inicio.Close()
             End If
         Else
             Inicio.Close()
@@ -640,7 +642,7 @@ Public Class Form1
         texto = texto.replace("D", "<<>>><><>>>><<>><>><<><")
         texto = texto.replace("X", "<<>>><<>>><<>>><<<<<>><")
         texto = texto.replace("Y", "<>><<>>>>><<<>>><<>>><<")
-        texto = texto.replace("Z", "<>><<>>>>><<><>><><<><>")
+        texto = texto.replace("Z", "<>><<>>>>><<><>><><<><<")
         texto = texto.replace("Á", "<<>>><<<>>><<<<>><<<<><")
         texto = texto.replace("É", "<<>><>>><<<>><>>><<<<>>")
         texto = texto.replace("Í", "<<<>><<>><>>><<>>><><<>")
@@ -732,7 +734,7 @@ Public Class Form1
         texto = texto.replace("<<>>><><>>>><<>><>><<><", "D")
         texto = texto.replace("<<>>><<>>><<>>><<<<<>><", "X")
         texto = texto.replace("<>><<>>>>><<<>>><<>>><<", "Y")
-        texto = texto.replace("<>><<>>>>><<><>><><<><>", "Z")
+        texto = texto.replace("<>><<>>>>><<><>><><<><<", "Z")
         texto = texto.replace("<<>>><<<>>><<<<>><<<<><", "Á")
         texto = texto.replace("<<>><>>><<<>><>>><<<<>>", "É")
         texto = texto.replace("<<<>><<>><>>><<>>><><<>", "Í")

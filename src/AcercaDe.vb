@@ -1,0 +1,3 @@
+Public Class AcercaDe
+
+End Class
