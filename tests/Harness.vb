@@ -17,6 +17,7 @@ Friend Module Harness
     Public Function Start(Optional ByVal fresh As Boolean = True) As Form1
         If fresh Then FreshSettings()
         Forms.Inicio.Show()
+        Application.DoEvents()
         Return Forms.Form1
     End Function
 
@@ -40,7 +41,7 @@ Friend Module Harness
         AddHandler closer.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
                                         shown += 1
-                                        f.Close()
+                                        f.DialogResult = DialogResult.Cancel
                                     Next
                                 End Sub
         closer.Start()
@@ -61,15 +62,25 @@ Friend Module Harness
     End Function
 
     Public Sub CloseAll()
+        Application.DoEvents()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             f.Dispose()
         Next
+        Forms.Inicio = Nothing
+        Application.DoEvents()
     End Sub
 
 End Module
 
 Public MustInherit Class FormTests
     Implements IDisposable
+
+    Shared Sub New()
+        'under Mono a form that a test has closed can still get a late paint message: that alone is passed over
+        AddHandler Application.ThreadException, Sub(o, e)
+                                                    If Not TypeOf e.Exception Is ObjectDisposedException Then Throw e.Exception
+                                                End Sub
+    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         CloseAll()

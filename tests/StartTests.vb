@@ -4,6 +4,7 @@ Public Class StartTests
     <Fact>
     Public Sub StartFillsAFreshSettingsFolderAndPrompts()
         Dim chat As Form1 = Start()
+        Dim inicio As Inicio = Forms.Inicio
         For Each opcion As String In {"entrada", "permanencia", "salida", "minimizaran", "notificaciones"}
             Assert.Equal("True", IO.File.ReadAllText(Settings(opcion & ".boolean")))
         Next
@@ -11,6 +12,8 @@ Public Class StartTests
         Assert.Equal(Environment.UserName, IO.File.ReadAllText(Settings("usuario.texto")))
         Assert.True(chat.Visible)
         Assert.Equal("Seleccione una carpeta compartida de DropBox para iniciar una conversación." & vbNewLine & "Archivo>Abrir Conversación", chat.TextBox1.Text)
+        chat.SalirToolStripMenuItem.PerformClick()
+        Assert.True(inicio.IsDisposed)
     End Sub
 
     <Fact>
