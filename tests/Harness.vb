@@ -57,6 +57,15 @@ Friend Module Harness
         Return Dialogs(Sub() Raise(chat.OpenFileDialog1, "OnFileOk", New ComponentModel.CancelEventArgs()))
     End Function
 
+    'pumps messages until the window manager has done what was asked, for 5 s at most
+    Public Sub WaitFor(ByVal done As Func(Of Boolean))
+        Dim hasta As Date = Date.Now.AddSeconds(5)
+        Do Until done() OrElse Date.Now > hasta
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+    End Sub
+
     Public Function Conversation(ByVal chat As Form1, ByVal path As String) As String
         Return chat.destraducir(IO.File.ReadAllText(path))
     End Function
@@ -64,6 +73,8 @@ Friend Module Harness
     Public Sub CloseAll()
         Application.DoEvents()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            'Mono's NotifyIcon does not join its form's components, so it is disposed by itself
+            If TypeOf f Is Form1 Then DirectCast(f, Form1).NotifyIcon1.Dispose()
             f.Dispose()
         Next
         Forms.Inicio = Nothing
