@@ -463,12 +463,12 @@ Public Class Form1
 
     Private Sub FuenteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FuenteToolStripMenuItem.Click
         FontDialog1.ShowDialog()
-        TextBox1.Font = FontDialog1.Font
+        TextBox1.Font = FontDialog1.Font.Clone()
         TextBox1.ForeColor = FontDialog1.Color
     End Sub
 
     Private Sub FontDialog1_Apply(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FontDialog1.Apply
-        TextBox1.Font = FontDialog1.Font
+        TextBox1.Font = FontDialog1.Font.Clone()
         TextBox1.ForeColor = FontDialog1.Color
     End Sub
 

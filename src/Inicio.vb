@@ -4,7 +4,6 @@ Public Class Inicio
     Private Sub Inicio_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'crear la carpeta de configuración y abrir el chat'
         IO.Directory.CreateDirectory(Form1.directorio)
-        Me.ShowInTaskbar = False
         Form1.Show()
     End Sub
 

@@ -86,13 +86,6 @@ End Module
 Public MustInherit Class FormTests
     Implements IDisposable
 
-    Shared Sub New()
-        'under Mono a form that a test has closed can still get a late paint message: that alone is passed over
-        AddHandler Application.ThreadException, Sub(o, e)
-                                                    If Not TypeOf e.Exception Is ObjectDisposedException Then Throw e.Exception
-                                                End Sub
-    End Sub
-
     Public Sub Dispose() Implements IDisposable.Dispose
         CloseAll()
     End Sub

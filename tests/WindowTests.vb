@@ -22,7 +22,10 @@ Public Class WindowTests
         chat.FontDialog1.Font = New Drawing.Font(Drawing.FontFamily.GenericSerif, 16)
         chat.FontDialog1.Color = Drawing.Color.Blue
         Raise(chat.FontDialog1, "OnApply", EventArgs.Empty)
+        'Mono's dialog disposes its font when another one is chosen in it: the box keeps a font of its own
+        chat.FontDialog1.Font.Dispose()
         Assert.Equal(16.0F, chat.TextBox1.Font.Size)
+        Assert.True(chat.TextBox1.Font.GetHeight() > 0)
         Assert.Equal(Drawing.Color.Blue, chat.TextBox1.ForeColor)
         chat.FontDialog1.Font = New Drawing.Font(Drawing.FontFamily.GenericMonospace, 10)
         chat.FontDialog1.Color = Drawing.Color.Red
