@@ -249,7 +249,7 @@ Public Class Form1
 
                             Exit Do
                         Catch ex As Exception
-
+                            Exit Do
                         End Try
                     Loop
                     Exit Do
@@ -454,7 +454,7 @@ Public Class Form1
     End Sub
 
     Private Sub SaveFileDialog1_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles SaveFileDialog1.FileOk
-        IO.File.AppendAllText(SaveFileDialog1.FileName, TextBox1.Text)
+        IO.File.WriteAllText(SaveFileDialog1.FileName, TextBox1.Text)
     End Sub
 
     Private Sub SalirToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SalirToolStripMenuItem.Click
@@ -545,7 +545,8 @@ Public Class Form1
                         Inicio.Close()
                         Exit Do
                     Catch ex As Exception
-
+                        Inicio.Close()
+                        Exit Do
                     End Try
                 Loop
             Else

@@ -115,6 +115,18 @@ Public Class ConversationTests
         Dim u As String = Environment.UserName
         Assert.Matches("^" & cabecera & "--------" & u & " sigue conectado\. .+--------\r\n--------" & u & " ha salido\. .+--------\r\n$", Conversation(chat, sala))
         Assert.True(inicio.IsDisposed)
+
+        'a conversation file that can't be written does not hold the close
+        chat = Start(False)
+        Open(chat, sala)
+        inicio = Forms.Inicio
+        Dim escrito As String = Conversation(chat, sala)
+        Using bloqueo As New IO.FileStream(sala, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
+            Task.Delay(2000).ContinueWith(Sub(t) bloqueo.Dispose())
+            chat.SalirToolStripMenuItem.PerformClick()
+            Assert.Equal(escrito, Conversation(chat, sala))
+        End Using
+        Assert.True(inicio.IsDisposed)
     End Sub
 
     <Fact>

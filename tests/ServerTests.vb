@@ -32,6 +32,18 @@ Public Class ServerTests
             Raise(chat.Timer4, "OnTick", EventArgs.Empty)
             esperado &= "Tercero(m3)        " & vbNewLine
             Assert.Equal(esperado, Conversation(chat, sala))
+            'a conversation file that can't be written now gets the message at the next opening, and doesn't hold the window
+            IO.File.WriteAllText(IO.Path.Combine(mensajes, "Chat Dropbox", "mensajechat4.texto"), "Cuarto")
+            Using bloqueo As New IO.FileStream(sala, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
+                Task.Delay(2000).ContinueWith(Sub(t) bloqueo.Dispose())
+                Open(chat, sala)
+                Raise(chat.Timer4, "OnTick", EventArgs.Empty)
+                Assert.Equal(esperado, Conversation(chat, sala))
+            End Using
+            Open(chat, sala)
+            Raise(chat.Timer4, "OnTick", EventArgs.Empty)
+            esperado &= "Cuarto(m4)        " & vbNewLine
+            Assert.Equal(esperado, Conversation(chat, sala))
         Finally
             Net.WebRequest.DefaultWebProxy = Nothing
         End Try
@@ -39,7 +51,7 @@ Public Class ServerTests
         IO.File.Delete(IO.Path.Combine(mensajes, "Chat Dropbox", "mensajechat1.texto"))
         Open(chat, sala)
         Raise(chat.Timer4, "OnTick", EventArgs.Empty)
-        Assert.Equal(cabecera & "Bienvenidos(m1)        " & vbNewLine & "Nueva versión(m2)        " & vbNewLine & "Tercero(m3)        " & vbNewLine, Conversation(chat, sala))
+        Assert.Equal(cabecera & "Bienvenidos(m1)        " & vbNewLine & "Nueva versión(m2)        " & vbNewLine & "Tercero(m3)        " & vbNewLine & "Cuarto(m4)        " & vbNewLine, Conversation(chat, sala))
     End Sub
 
 End Class

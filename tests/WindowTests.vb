@@ -10,6 +10,7 @@ Public Class WindowTests
         Raise(chat.Timer1, "OnTick", EventArgs.Empty)
         Raise(chat.Timer1, "OnTick", EventArgs.Empty)
         Dim copia As String = IO.Path.Combine(Folder(), "copia.txt")
+        IO.File.WriteAllText(copia, "copia anterior")
         chat.SaveFileDialog1.FileName = copia
         Raise(chat.SaveFileDialog1, "OnFileOk", New ComponentModel.CancelEventArgs())
         Assert.Contains("ana dice: adiós", chat.TextBox1.Text)
