@@ -122,7 +122,7 @@ Public Class ConversationTests
         inicio = Forms.Inicio
         Dim escrito As String = Conversation(chat, sala)
         Using bloqueo As New IO.FileStream(sala, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
-            Task.Delay(2000).ContinueWith(Sub(t) bloqueo.Dispose())
+            Task.Delay(5000).ContinueWith(Sub(t) bloqueo.Dispose())
             chat.SalirToolStripMenuItem.PerformClick()
             Assert.Equal(escrito, Conversation(chat, sala))
         End Using

@@ -35,7 +35,7 @@ Public Class ServerTests
             'a conversation file that can't be written now gets the message at the next opening, and doesn't hold the window
             IO.File.WriteAllText(IO.Path.Combine(mensajes, "Chat Dropbox", "mensajechat4.texto"), "Cuarto")
             Using bloqueo As New IO.FileStream(sala, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
-                Task.Delay(2000).ContinueWith(Sub(t) bloqueo.Dispose())
+                Task.Delay(5000).ContinueWith(Sub(t) bloqueo.Dispose())
                 Open(chat, sala)
                 Raise(chat.Timer4, "OnTick", EventArgs.Empty)
                 Assert.Equal(esperado, Conversation(chat, sala))
