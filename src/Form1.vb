@@ -242,16 +242,12 @@ Public Class Form1
                 End If
                 j += 1
                 If j + tama >= TextBox1.Text.Length Then
-                    Do
-                        Try
-                            IO.File.AppendAllText(archivo, Inicio.cargarweb("http://chat-updates.example/Chat%20Dropbox/mensajechat" & Replace(Str(i), " ", "") & ".texto") _
-                         + "(m" + Replace(Str(i), " ", "") + ")        " + vbNewLine)
+                    Try
+                        IO.File.AppendAllText(archivo, Inicio.cargarweb("http://chat-updates.example/Chat%20Dropbox/mensajechat" & Replace(Str(i), " ", "") & ".texto") _
+                     + "(m" + Replace(Str(i), " ", "") + ")        " + vbNewLine)
+                    Catch ex As Exception
 
-                            Exit Do
-                        Catch ex As Exception
-                            Exit Do
-                        End Try
-                    Loop
+                    End Try
                     Exit Do
                 End If
             Loop
@@ -529,26 +525,22 @@ Public Class Form1
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If salida Then
             If IO.File.Exists(archivo) Then
-                Do
-                    Try
-                        If IdiomaEspañolToolStripMenuItem.Text = "Idioma: Español" Then
-                            'es el Español'
-                            IO.File.AppendAllText(archivo, traducir("--------" & usuario & _
-                                                                    " ha salido. " & Date.Now & _
-                                                                    "--------" & vbNewLine))
-                        ElseIf IdiomaEspañolToolStripMenuItem.Text = "Language: English" Then
-                            'es el English'
-                            IO.File.AppendAllText(archivo, traducir("--------" & usuario & _
-                                                                    " left. " & Date.Now & _
-                                                                    "--------" & vbNewLine))
-                        End If
-                        Inicio.Close()
-                        Exit Do
-                    Catch ex As Exception
-                        Inicio.Close()
-                        Exit Do
-                    End Try
-                Loop
+                Try
+                    If IdiomaEspañolToolStripMenuItem.Text = "Idioma: Español" Then
+                        'es el Español'
+                        IO.File.AppendAllText(archivo, traducir("--------" & usuario & _
+                                                                " ha salido. " & Date.Now & _
+                                                                "--------" & vbNewLine))
+                    ElseIf IdiomaEspañolToolStripMenuItem.Text = "Language: English" Then
+                        'es el English'
+                        IO.File.AppendAllText(archivo, traducir("--------" & usuario & _
+                                                                " left. " & Date.Now & _
+                                                                "--------" & vbNewLine))
+                    End If
+                    Inicio.Close()
+                Catch ex As Exception
+                    Inicio.Close()
+                End Try
             Else
                 Inicio.Close()
             End If
